@@ -50,9 +50,9 @@ Module basORCA_Yoyaku_Mail
         If strFileName.EndsWith("\") = False Then strFileName += "\"
         strFileName = strFileName & Get_AppExeName2() & ".ini"
         For index As Integer = 1 To 8
-            ' Inverse of the \n expansion in Get_Sys, so the message text fits on one INI line.
-            strDoc(index) = strDoc(index).Replace(vbCrLf, "\n")
-            intLen = WritePrivateProfileString("Option", "Doc" & index.ToString("00"), strDoc(index), strFileName)
+            ' Inverse of the \n expansion in Get_Sys, so the message text fits on one INI line;
+            ' strDoc keeps its line breaks.
+            intLen = WritePrivateProfileString("Option", "Doc" & index.ToString("00"), strDoc(index).Replace(vbCrLf, "\n"), strFileName)
             intLen = WritePrivateProfileString("Option", "Hed" & index.ToString("00"), strHed(index), strFileName)
         Next
         intLen = WritePrivateProfileString("Option", "MailFrom", strMailFrom, strFileName)
