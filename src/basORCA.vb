@@ -107,10 +107,11 @@ Module basORCA
 
     Private Function Execute_Query(ByVal conn As NpgsqlConnection, ByVal cmd As NpgsqlCommand, ByVal strSQL As String, ByVal intMode As Integer) As Integer
 
+        ' A reader still open is closed first, except the one on NpgsqlConn while NpgsqlConn2 updates.
+        If NpgsqlDataRdr IsNot Nothing AndAlso Not NpgsqlDataRdr.IsClosed AndAlso (intMode = 1 OrElse conn Is NpgsqlConn) Then NpgsqlDataRdr.Close()
         cmd.Connection = conn
         cmd.CommandText = strSQL
         If intMode = 1 Then
-            If NpgsqlDataRdr IsNot Nothing AndAlso Not NpgsqlDataRdr.IsClosed Then NpgsqlDataRdr.Close()
             NpgsqlDataRdr = cmd.ExecuteReader()
         Else
             cmd.ExecuteNonQuery()

@@ -188,8 +188,12 @@ Public Class frmCautionMail
             & " ORDER BY tbl_yyk.yyktime,tbl_yyk.sryka,tbl_yyk.drcd,tbl_yykcom.rennum"
 
         intRet = Execute_QueryNpgSQL(strSQL, 1)
+        strNowPatientID = ""
         If NpgsqlDataRdr IsNot Nothing AndAlso NpgsqlDataRdr.HasRows Then
             Do While NpgsqlDataRdr.Read
+                ' The LEFT JOIN gives one row per comment; the appointment's later comment rows
+                ' follow the one just sent and are not sent again.
+                If NpgsqlDataRdr("ptid").ToString.Trim = strNowPatientID Then Continue Do
 
                 '患者ID退避（更新用）
                 strNowPatientID = NpgsqlDataRdr("ptid").ToString.Trim
