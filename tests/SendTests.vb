@@ -1,0 +1,113 @@
+Imports Npgsql
+
+Public Class SendTests
+
+    ' Searches today's appointments and chooses template 1.
+    Private Shared Sub SearchAndChoose(ByVal main As frmMain)
+        main.cmdSearch.PerformClick()
+        main.cmdDoc1.PerformClick()
+        NewMails()
+    End Sub
+
+    <Fact>
+    Public Sub SendAllMailsEveryListedRowItsOwnBodyAndLogsEach()
+        Prepare()
+        Dim mails As List(Of Mail) = Nothing
+        RunProgram(Sub(main)
+                       main.cmdSearch.PerformClick()
+                       main.cmdSendAll.PerformClick()
+                       main.cmdDoc1.PerformClick()
+                       MessageAnswers.Enqueue(DialogResult.No)
+                       main.cmdSendAll.PerformClick()
+                       Assert.Empty(NewMails())
+                       main.cmdSendAll.PerformClick()
+                       mails = NewMails()
+                   End Sub)
+        Assert.Equal({"エラー:送信文を選択して下さい。", "送信確認:表示されているデータにメールを送信しますか？", "送信確認:表示されているデータにメールを送信しますか？"}, Messages)
+        Assert.Equal({"taro@patient.example", "hanako@patient.example", "ichiro@patient.example", "jiro@patient.example", "misaki@patient.example"}, mails.Select(Function(m) m.Headers("To")))
+        Assert.All(mails, Sub(m)
+                              Assert.Equal("ご予約のお知らせ", m.Subject)
+                              Assert.Equal("clinic@clinic.example", m.Headers("From"))
+                              Assert.False(m.Headers.ContainsKey("Cc"))
+                          End Sub)
+        Assert.Equal(Today & " 10:30" & vbCrLf & "外科 井上 恵子 検査", mails(1).Body)
+        Assert.Equal(5, LogLines().Count(Function(l) l.Contains(vbTab & "一括メール送信" & vbTab)))
+        Assert.Contains("患者番号：00002 鈴木 花子(hanako@patient.example)宛てに、件名：ご予約のお知らせ", LogLines()(1))
+    End Sub
+
+    <Fact>
+    Public Sub SendPersonMailsTheCurrentRowWithCcAndBcc()
+        Prepare()
+        Dim mails As List(Of Mail) = Nothing
+        RunProgram(Sub(main)
+                       SearchAndChoose(main)
+                       main.dgvData.CurrentCell = main.dgvData.Rows(3).Cells(0)
+                       main.cmdSendPerson.PerformClick()
+                       mails = NewMails()
+                   End Sub)
+        Assert.Equal({"送信確認:患者番号：00003 佐藤 次郎にメールを送信しますか？"}, Messages)
+        Assert.Equal("jiro@patient.example", mails.Single().Headers("To"))
+        Assert.Equal("cc@clinic.example", mails.Single().Headers("Cc"))
+        Assert.Equal("jiro@patient.example, cc@clinic.example, bcc@clinic.example", mails.Single().Headers("X-RcptTo"))
+        Assert.Equal(Today & " 14:00" & vbCrLf & "内科 井上 恵子 予防接種", mails.Single().Body)
+        Assert.Contains(vbTab & "単独メール送信" & vbTab & "患者番号：00003 佐藤 次郎", LogLines().Single())
+    End Sub
+
+    <Fact>
+    Public Sub SampleSendUsesItsOwnServerAndRestoresTheSettings()
+        Prepare()
+        Dim failure As Exception = Nothing
+        RunProgram(Sub(main)
+                       Assert.True(main.cmdSendSample.Visible)
+                       SearchAndChoose(main)
+                       MessageAnswers.Enqueue(DialogResult.No)
+                       main.cmdSendSample.PerformClick()
+                       Assert.Equal({"127.0.0.1", "2525", "clinic"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser})
+                       failure = Record.Exception(Sub() main.cmdSendSample.PerformClick())
+                       Assert.Equal({"127.0.0.1", "2525", "clinic", "secret"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser, strSMTPPass})
+                       Assert.Empty(NewMails())
+                   End Sub)
+        Assert.IsType(Of Net.Mail.SmtpException)(failure)
+        Assert.Contains("smtp.sample.example", failure.ToString())
+    End Sub
+
+    <Fact>
+    Public Sub ReminderMailsEachDueUnarrivedAppointmentOnceAndStops()
+        Prepare()
+        Using conn As New NpgsqlConnection("Host=127.0.0.1;Port=55432;Database=orca;Username=orca;Password=orca")
+            conn.Open()
+            Call New NpgsqlCommand("UPDATE tbl_yyk SET termid=''", conn).ExecuteNonQuery()
+        End Using
+        Dim mails As List(Of Mail) = Nothing
+        Dim again As List(Of Mail) = Nothing
+        Dim listed As String() = Nothing
+        RunProgram(Sub(main)
+                       Assert.True(main.mnuDayMail.Enabled)
+                       NewMails()
+                       Answer(Of frmCautionMail)(Sub(f)
+                                                     f.cmdStart.PerformClick()
+                                                     f.cmdDoc1.PerformClick()
+                                                     f.cmdStart.PerformClick()
+                                                     Assert.True(f.Timer1.Enabled AndAlso f.cmdStop.Enabled AndAlso Not f.cmdClose.Enabled)
+                                                     ' One check as a tick at 10:45 makes it: due up to 11:15 with the 30 minutes set.
+                                                     GetType(frmCautionMail).GetField("strWTime", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, "10:45")
+                                                     f.Search_Data()
+                                                     mails = NewMails()
+                                                     f.Search_Data()
+                                                     again = NewMails()
+                                                     listed = f.lisData.Items.Cast(Of String).ToArray()
+                                                     f.cmdStop.PerformClick()
+                                                     Assert.False(f.Timer1.Enabled)
+                                                     f.cmdClose.PerformClick()
+                                                 End Sub)
+                       main.mnuDayMail.PerformClick()
+                   End Sub)
+        Assert.Equal({"開始エラー:送信文を選択して下さい。"}, Messages)
+        Assert.Equal({"taro@patient.example", "hanako@patient.example"}, mails.Select(Function(m) m.Headers("To")))
+        Assert.Equal("taro@patient.example, cc@clinic.example, bcc@clinic.example", mails(0).Headers("X-RcptTo"))
+        Assert.Equal(Today & " 09:00" & vbCrLf & "内科 青木 一郎 診察", mails(0).Body)
+        Assert.Empty(again)
+        Assert.Equal({"患者番号：00001 山田 太郎(taro@patient.example)宛てに、件名：ご予約のお知らせを送信", "患者番号：00002 鈴木 花子(hanako@patient.example)宛てに、件名：ご予約のお知らせを送信"}, listed)
+        Assert.Equal(2, LogLines().Count(Function(l) l.Contains(vbTab & "メール送信" & vbTab)))
+    End Sub
+End Class
