@@ -4,12 +4,15 @@
 #    afresh from stubs/orca.sql, login orca / password orca (checked);
 #  - an SMTP catcher (python3-aiosmtpd) on port 2525 that keeps each message as a file in
 #    $ORCA_STUBS/mail/new;
+#  - the program's fixed sample server smtp.sample.example: a hosts entry points the name at
+#    127.0.0.1, where a second catcher on port 587 keeps each message in $ORCA_STUBS/sample-mail/new;
 #  - an Xvfb display :99.
 set -eu
 STUBS=$(cd "$(dirname "$0")" && pwd)
 RUN=${ORCA_STUBS:-/tmp/orca-yoyaku-stubs}
 PGBIN=/usr/lib/postgresql/15/bin
-mkdir -p "$RUN/mail/new" "$RUN/mail/cur" "$RUN/mail/tmp" "$RUN/pg" "$RUN/sock"
+mkdir -p "$RUN/mail/new" "$RUN/mail/cur" "$RUN/mail/tmp" "$RUN/sample-mail/new" "$RUN/sample-mail/cur" \
+    "$RUN/sample-mail/tmp" "$RUN/pg" "$RUN/sock"
 chown postgres "$RUN/pg" "$RUN/sock"
 
 wait_port() {
@@ -41,5 +44,10 @@ PGPASSWORD=orca psql -q -h 127.0.0.1 -p 55432 -U orca -d orca -v ON_ERROR_STOP=1
 if ! (echo >/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
     setsid /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox "$RUN/mail" >"$RUN/smtp.log" 2>&1 &
 fi
+grep -q '[[:space:]]smtp\.sample\.example\b' /etc/hosts || echo '127.0.0.1 smtp.sample.example' >>/etc/hosts
+if ! (echo >/dev/tcp/127.0.0.1/587) 2>/dev/null; then
+    setsid /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:587 -c aiosmtpd.handlers.Mailbox "$RUN/sample-mail" >"$RUN/sample-smtp.log" 2>&1 &
+fi
 wait_port 2525
+wait_port 587
 for _ in $(seq 1 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.1; done

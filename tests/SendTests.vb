@@ -54,21 +54,31 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub SampleSendUsesItsOwnServerAndRestoresTheSettings()
+    Public Sub SampleSendMailsTheRowThroughItsOwnServerAndRestoresTheSettings()
         Prepare()
-        Dim failure As Exception = Nothing
+        Dim samples As List(Of Mail) = Nothing
+        Dim mails As List(Of Mail) = Nothing
         RunProgram(Sub(main)
                        Assert.True(main.cmdSendSample.Visible)
                        SearchAndChoose(main)
+                       NewMails(SampleMailDir)
+                       main.dgvData.CurrentCell = main.dgvData.Rows(1).Cells(0)
                        MessageAnswers.Enqueue(DialogResult.No)
                        main.cmdSendSample.PerformClick()
-                       Assert.Equal({"127.0.0.1", "2525", "clinic"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser})
-                       failure = Record.Exception(Sub() main.cmdSendSample.PerformClick())
                        Assert.Equal({"127.0.0.1", "2525", "clinic", "secret"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser, strSMTPPass})
-                       Assert.Empty(NewMails())
+                       main.cmdSendSample.PerformClick()
+                       Assert.Equal({"127.0.0.1", "2525", "clinic", "secret"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser, strSMTPPass})
+                       main.cmdSendPerson.PerformClick()
+                       samples = NewMails(SampleMailDir)
+                       mails = NewMails()
                    End Sub)
-        Assert.IsType(Of Net.Mail.SmtpException)(failure)
-        Assert.Contains("smtp.sample.example", failure.ToString())
+        Assert.Equal(Enumerable.Repeat("送信確認:患者番号：00002 鈴木 花子にメールを送信しますか？", 3), Messages)
+        Dim sample As Mail = samples.Single()
+        Assert.Equal({"clinic@clinic.example", "hanako@patient.example", "cc@clinic.example", "hanako@patient.example, cc@clinic.example, bcc@clinic.example"}, {sample.Headers("From"), sample.Headers("To"), sample.Headers("Cc"), sample.Headers("X-RcptTo")})
+        Assert.Equal(Today & " 10:30" & vbCrLf & "外科 井上 恵子 検査", sample.Body)
+        Assert.Equal("hanako@patient.example", mails.Single().Headers("To"))
+        Assert.Contains(vbTab & "SAMPLEメール送信" & vbTab & "患者番号：00002 鈴木 花子(hanako@patient.example)", LogLines()(0))
+        Assert.Equal(2, LogLines().Length)
     End Sub
 
     <Fact>

@@ -10,6 +10,7 @@ Public Module Stand
     Public ReadOnly IniFile As String = Path.Combine(AppDir, "ORCAYoyakuMail.ini")
     Public ReadOnly LogFile As String = Path.Combine(AppDir, "ORCAYoyakuMail.log")
     Public ReadOnly MailDir As String = Path.Combine(If(Environment.GetEnvironmentVariable("ORCA_STUBS"), "/tmp/orca-yoyaku-stubs"), "mail", "new")
+    Public ReadOnly SampleMailDir As String = Path.Combine(MailDir, "..", "..", "sample-mail", "new")
     Public ReadOnly Today As String = Date.Today.ToString("yyyy/MM/dd")
 
     Public Const Settings As String = "[ORCA]" & vbLf & "IPAddress=127.0.0.1" & vbLf & "PortNumber=55432" & vbLf & "DBName=orca" & vbLf & "UserName=orca" & vbLf & "UserPass=orca" & vbLf &
@@ -37,11 +38,11 @@ Public Module Stand
 
     Private ReadOnly Seen As New HashSet(Of String)
 
-    ' The mails that the SMTP catcher received since the last call.
-    Public Function NewMails() As List(Of Mail)
+    ' The mails that the SMTP catcher (by default the one on 2525) received since the last call.
+    Public Function NewMails(Optional ByVal dir As String = Nothing) As List(Of Mail)
         Dim jis As Encoding = Encoding.GetEncoding("iso-2022-jp")
         Dim mails As New List(Of Mail)
-        For Each f In Directory.GetFiles(MailDir).OrderBy(Function(x) File.GetLastWriteTimeUtc(x)).ThenBy(Function(x) x)
+        For Each f In Directory.GetFiles(If(dir, MailDir)).OrderBy(Function(x) File.GetLastWriteTimeUtc(x)).ThenBy(Function(x) x)
             If Not Seen.Add(f) Then Continue For
             Dim raw As String = File.ReadAllText(f, Encoding.GetEncoding("iso-8859-1")).Replace(vbCrLf, vbLf)
             Dim split As Integer = raw.IndexOf(vbLf & vbLf)
