@@ -83,6 +83,7 @@ Module basMail
         Dim msg As MailMessage = New MailMessage(strwFrom, strwTo, strwSubject, strwBody)
         Dim smtp As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(strwSMTP)   '例：smtp.gmail.com
 
+        smtp.EnableSsl = True
         smtp.Credentials = New System.Net.NetworkCredential(strwID, strwPass)
         smtp.Timeout = 100000
 
@@ -114,7 +115,7 @@ Module basMail
             smtp.Host = strSMTPHost
             smtp.Port = intSMTPPort 'SMTPポートの指定
 
-            smtp.EnableSsl = False
+            smtp.EnableSsl = True
             smtp.Credentials = New System.Net.NetworkCredential(strSMTPUser, strSMTPPass)
 
             'メールを作成しSMTP送信

@@ -2,10 +2,13 @@
 # Stand-in services for tests and tries, on 127.0.0.1 only; safe to run again:
 #  - PostgreSQL 15 on port 55432 (own cluster, run as the postgres user), database orca loaded
 #    afresh from stubs/orca.sql, login orca / password orca (checked);
-#  - an SMTP catcher (python3-aiosmtpd) on port 2525 that keeps each message as a file in
-#    $ORCA_STUBS/mail/new;
+#  - an SMTP catcher (stubs/smtp.py) on port 2525, login clinic / password secret, that keeps each
+#    message as a file in $ORCA_STUBS/mail/new;
 #  - the program's fixed sample server smtp.sample.example: a hosts entry points the name at
-#    127.0.0.1, where a second catcher on port 587 keeps each message in $ORCA_STUBS/sample-mail/new;
+#    127.0.0.1, where a second catcher on port 587, with the program's sample login, keeps each
+#    message in $ORCA_STUBS/sample-mail/new;
+#  - both catchers ask for STARTTLS, with a self-signed certificate for localhost and
+#    smtp.sample.example that this user's Mono certificate store trusts;
 #  - an Xvfb display :99.
 set -eu
 STUBS=$(cd "$(dirname "$0")" && pwd)
@@ -41,12 +44,21 @@ CREATE DATABASE orca OWNER orca ENCODING 'UTF8' TEMPLATE template0;
 SQL
 PGPASSWORD=orca psql -q -h 127.0.0.1 -p 55432 -U orca -d orca -v ON_ERROR_STOP=1 -f "$STUBS/orca.sql" >/dev/null
 
+if [ ! -f "$RUN/smtp-key.pem" ]; then
+    (umask 077 && openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=orca-yoyaku-stubs \
+        -addext basicConstraints=critical,CA:FALSE -addext subjectAltName=DNS:localhost,DNS:smtp.sample.example \
+        -keyout "$RUN/smtp-key.pem" -out "$RUN/smtp-cert.pem" 2>/dev/null)
+fi
+# Mono's TLS looks its trusted certificates up by subject hash in this folder.
+TRUST=$HOME/.config/.mono/new-certs/Trust
+mkdir -p "$TRUST" && cp "$RUN/smtp-cert.pem" "$TRUST/$(openssl x509 -subject_hash -noout -in "$RUN/smtp-cert.pem").0"
 if ! (echo >/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
-    setsid /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox "$RUN/mail" >"$RUN/smtp.log" 2>&1 &
+    setsid /usr/bin/python3 "$STUBS/smtp.py" 2525 "$RUN/mail" "$RUN/smtp-cert.pem" "$RUN/smtp-key.pem" clinic secret >"$RUN/smtp.log" 2>&1 &
 fi
 grep -q '[[:space:]]smtp\.sample\.example\b' /etc/hosts || echo '127.0.0.1 smtp.sample.example' >>/etc/hosts
 if ! (echo >/dev/tcp/127.0.0.1/587) 2>/dev/null; then
-    setsid /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:587 -c aiosmtpd.handlers.Mailbox "$RUN/sample-mail" >"$RUN/sample-smtp.log" 2>&1 &
+    setsid /usr/bin/python3 "$STUBS/smtp.py" 587 "$RUN/sample-mail" "$RUN/smtp-cert.pem" "$RUN/smtp-key.pem" \
+        sample@sample.example YOUR_SMTP_PASSWORD >"$RUN/sample-smtp.log" 2>&1 &
 fi
 wait_port 2525
 wait_port 587

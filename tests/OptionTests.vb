@@ -68,7 +68,7 @@ Public Class OptionTests
                    End Sub)
         Assert.Equal({"指定エラー:全項目の指定が必要です。", "指定エラー:全項目の指定が必要です。"}, Messages)
         Get_Sys_SMTP()
-        Assert.Equal({"127.0.0.1", "2526", "desk", "secret"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser, strSMTPPass})
+        Assert.Equal({"localhost", "2526", "desk", "secret"}, {strSMTPHost, intSMTPPort.ToString, strSMTPUser, strSMTPPass})
     End Sub
 
     <Fact>

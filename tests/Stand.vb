@@ -14,7 +14,7 @@ Public Module Stand
     Public ReadOnly Today As String = Date.Today.ToString("yyyy/MM/dd")
 
     Public Const Settings As String = "[ORCA]" & vbLf & "IPAddress=127.0.0.1" & vbLf & "PortNumber=55432" & vbLf & "DBName=orca" & vbLf & "UserName=orca" & vbLf & "UserPass=orca" & vbLf &
-        "[SMTP]" & vbLf & "ServerName=127.0.0.1" & vbLf & "PortNumber=2525" & vbLf & "UserName=clinic" & vbLf & "UserPass=secret" & vbLf &
+        "[SMTP]" & vbLf & "ServerName=localhost" & vbLf & "PortNumber=2525" & vbLf & "UserName=clinic" & vbLf & "UserPass=secret" & vbLf &
         "[Option]" & vbLf & "Hed01=ご予約のお知らせ" & vbLf & "Doc01=＊１ ＊２\n＊３ ＊４ ＊５" & vbLf & "Doc02=" & vbLf &
         "MailFrom=clinic@clinic.example" & vbLf & "MailCC=cc@clinic.example" & vbLf & "MailBCC=bcc@clinic.example" & vbLf & "CautionMail=1" & vbLf & "CautionTime=30" & vbLf
 
