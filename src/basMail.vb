@@ -81,7 +81,7 @@ Module basMail
                               ByVal strwFrom As String, ByVal strwTo As String, ByVal strwSubject As String, ByVal strwBody As String) As Integer
 
         Dim msg As MailMessage = New MailMessage(strwFrom, strwTo, strwSubject, strwBody)
-        Dim smtp As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(strwSMTP)   '例：smtp.gmail.com
+        Dim smtp As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(strwSMTP, intwPort)   '例：smtp.gmail.com
 
         smtp.EnableSsl = True
         smtp.Credentials = New System.Net.NetworkCredential(strwID, strwPass)
@@ -93,6 +93,9 @@ Module basMail
         Catch ex As Exception
             Return (1)
 
+        Finally
+            msg.Dispose()
+            smtp.Dispose()
         End Try
 
         Send_Mail = 0
@@ -151,6 +154,7 @@ Module basMail
                 End Try
             Finally
                 If sendMessage IsNot Nothing Then sendMessage.Dispose()
+                smtp.Dispose()
             End Try
             Send_Mail2 = 1
         Catch ex As Exception
