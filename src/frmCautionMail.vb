@@ -143,6 +143,9 @@ Public Class frmCautionMail
         Dim strDrName As String
         Dim strYyName As String
         Dim iLen As Integer
+        Dim strKeyCol() As String = {"hospnum", "srynaiyo", "drcd", "keyyyktime", "yykid"}     '予約を特定する列（tbl_yykcom と結ぶ列）
+        Dim strYYKKey As String
+        Dim hsSent As New HashSet(Of String)    'この検索で送信した予約
 
         '送信用
         strMailTo = strMailFrom
@@ -191,9 +194,13 @@ Public Class frmCautionMail
         strNowPatientID = ""
         If NpgsqlDataRdr IsNot Nothing AndAlso NpgsqlDataRdr.HasRows Then
             Do While NpgsqlDataRdr.Read
-                ' The LEFT JOIN gives one row per comment; the appointment's later comment rows
-                ' follow the one just sent and are not sent again.
-                If NpgsqlDataRdr("ptid").ToString.Trim = strNowPatientID Then Continue Do
+                ' The LEFT JOIN gives one row per comment, and the comment rows of appointments at
+                ' the same time, department and doctor interleave; each appointment is sent once.
+                strYYKKey = NpgsqlDataRdr("ptid").ToString.Trim
+                For Each strCol As String In strKeyCol
+                    strYYKKey &= "," & NpgsqlDataRdr(strCol).ToString
+                Next
+                If hsSent.Add(strYYKKey) = False Then Continue Do
 
                 '患者ID退避（更新用）
                 strNowPatientID = NpgsqlDataRdr("ptid").ToString.Trim
@@ -240,8 +247,13 @@ Public Class frmCautionMail
                 'メール送信済フラグを立てる
                 strSQL2 = "UPDATE tbl_yyk Set termid='1' WHERE ptid=" & strNowPatientID & " AND yykymd='" & strYYKYMD & "'"
                 ' Setting termid to '1' removes the row from the termid='' filter, so later ticks
-                ' do not send it again. The update covers every appointment that patient has that
-                ' day.
+                ' do not send it again. The update covers this appointment only, so the patient's
+                ' later appointments that day get their own reminders.
+                NpgsqlCmd2.Parameters.Clear()
+                For Each strCol As String In strKeyCol
+                    strSQL2 &= " AND " & strCol & " IS NOT DISTINCT FROM @" & strCol
+                    NpgsqlCmd2.Parameters.AddWithValue(strCol, NpgsqlDataRdr(strCol))
+                Next
                 intRet = Execute_QueryNpgSQL2(strSQL2, 0)
             Loop
         End If

@@ -81,43 +81,65 @@ Public Class SendTests
         Assert.Equal(2, LogLines().Length)
     End Sub
 
+    Private Shared Sub Orca(ByVal sql As String)
+        Using conn As New NpgsqlConnection("Host=127.0.0.1;Port=55432;Database=orca;Username=orca;Password=orca")
+            conn.Open()
+            Call New NpgsqlCommand(sql, conn).ExecuteNonQuery()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ReminderMailsEachDueUnarrivedAppointmentOnceAndStops()
         Prepare()
-        Using conn As New NpgsqlConnection("Host=127.0.0.1;Port=55432;Database=orca;Username=orca;Password=orca")
-            conn.Open()
-            Call New NpgsqlCommand("UPDATE tbl_yyk SET termid=''", conn).ExecuteNonQuery()
-        End Using
+        ' Beside the sample data: 00001 has an afternoon appointment too, and 00003 one at 09:00
+        ' with the same department and doctor as 00001, whose comment rows interleave with 00001's.
+        Orca("UPDATE tbl_yyk SET termid='';" &
+             "INSERT INTO tbl_yyk (ptid, yykymd, yyktime, keyyyktime, yykid, sryka, drcd, yykkbn, srynaiyo, kakren) VALUES " &
+             "(1, to_char(current_date, 'YYYYMMDD'), 1300, '1300', 1, '02', '10002', '02', '01', '01'), (3, to_char(current_date, 'YYYYMMDD'), 900, '0900', 2, '01', '10001', '01', '02', '01');" &
+             "INSERT INTO tbl_yykcom (yykid, keyyyktime, yykymd, drcd, srynaiyo, rennum, comment) VALUES " &
+             "(2, '0900', to_char(current_date, 'YYYYMMDD'), '10001', '02', 1, 'a'), (2, '0900', to_char(current_date, 'YYYYMMDD'), '10001', '02', 2, 'b')")
         Dim mails As List(Of Mail) = Nothing
         Dim again As List(Of Mail) = Nothing
+        Dim afternoon As List(Of Mail) = Nothing
         Dim listed As String() = Nothing
-        RunProgram(Sub(main)
-                       Assert.True(main.mnuDayMail.Enabled)
-                       NewMails()
-                       Answer(Of frmCautionMail)(Sub(f)
-                                                     f.cmdStart.PerformClick()
-                                                     f.cmdDoc1.PerformClick()
-                                                     f.cmdStart.PerformClick()
-                                                     Assert.True(f.Timer1.Enabled AndAlso f.cmdStop.Enabled AndAlso Not f.cmdClose.Enabled)
-                                                     ' One check as a tick at 10:45 makes it: due up to 11:15 with the 30 minutes set.
-                                                     GetType(frmCautionMail).GetField("strWTime", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, "10:45")
-                                                     f.Search_Data()
-                                                     mails = NewMails()
-                                                     f.Search_Data()
-                                                     again = NewMails()
-                                                     listed = f.lisData.Items.Cast(Of String).ToArray()
-                                                     f.cmdStop.PerformClick()
-                                                     Assert.False(f.Timer1.Enabled)
-                                                     f.cmdClose.PerformClick()
-                                                 End Sub)
-                       main.mnuDayMail.PerformClick()
-                   End Sub)
+        Try
+            RunProgram(Sub(main)
+                           Assert.True(main.mnuDayMail.Enabled)
+                           NewMails()
+                           Answer(Of frmCautionMail)(Sub(f)
+                                                         f.cmdStart.PerformClick()
+                                                         f.cmdDoc1.PerformClick()
+                                                         f.cmdStart.PerformClick()
+                                                         Assert.True(f.Timer1.Enabled AndAlso f.cmdStop.Enabled AndAlso Not f.cmdClose.Enabled)
+                                                         ' One check as a tick at 10:45 makes it: due up to 11:15 with the 30 minutes set.
+                                                         Dim now As Reflection.FieldInfo = GetType(frmCautionMail).GetField("strWTime", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                                         now.SetValue(f, "10:45")
+                                                         f.Search_Data()
+                                                         mails = NewMails()
+                                                         f.Search_Data()
+                                                         again = NewMails()
+                                                         now.SetValue(f, "13:10")
+                                                         f.Search_Data()
+                                                         afternoon = NewMails()
+                                                         listed = f.lisData.Items.Cast(Of String).ToArray()
+                                                         f.cmdStop.PerformClick()
+                                                         Assert.False(f.Timer1.Enabled)
+                                                         f.cmdClose.PerformClick()
+                                                     End Sub)
+                           main.mnuDayMail.PerformClick()
+                       End Sub)
+        Finally
+            Orca("DELETE FROM tbl_yyk WHERE yyktime=1300 OR yykid=2; DELETE FROM tbl_yykcom WHERE yykid=2")
+        End Try
         Assert.Equal({"開始エラー:送信文を選択して下さい。"}, Messages)
-        Assert.Equal({"taro@patient.example", "hanako@patient.example"}, mails.Select(Function(m) m.Headers("To")))
-        Assert.Equal("taro@patient.example, cc@clinic.example, bcc@clinic.example", mails(0).Headers("X-RcptTo"))
-        Assert.Equal(Today & " 09:00" & vbCrLf & "内科 青木 一郎 診察", mails(0).Body)
+        Assert.Equal({"hanako@patient.example", "jiro@patient.example", "taro@patient.example"}, mails.Select(Function(m) m.Headers("To")).OrderBy(Function(t) t))
+        Dim taro As Mail = mails.Single(Function(m) m.Headers("To") = "taro@patient.example")
+        Assert.Equal("taro@patient.example, cc@clinic.example, bcc@clinic.example", taro.Headers("X-RcptTo"))
+        Assert.Equal(Today & " 09:00" & vbCrLf & "内科 青木 一郎 診察", taro.Body)
         Assert.Empty(again)
-        Assert.Equal({"患者番号：00001 山田 太郎(taro@patient.example)宛てに、件名：ご予約のお知らせを送信", "患者番号：00002 鈴木 花子(hanako@patient.example)宛てに、件名：ご予約のお知らせを送信"}, listed)
-        Assert.Equal(2, LogLines().Count(Function(l) l.Contains(vbTab & "メール送信" & vbTab)))
+        Assert.Equal({"taro@patient.example", Today & " 13:00" & vbCrLf & "外科 井上 恵子 検査"}, {afternoon.Single().Headers("To"), afternoon.Single().Body})
+        Assert.Equal("患者番号：00002 鈴木 花子(hanako@patient.example)宛てに、件名：ご予約のお知らせを送信", listed(2))
+        Assert.Equal(4, listed.Length)
+        Assert.Equal(4, LogLines().Count(Function(l) l.Contains(vbTab & "メール送信" & vbTab)))
     End Sub
 End Class
