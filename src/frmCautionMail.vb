@@ -105,9 +105,11 @@ Public Class frmCautionMail
         ' search, not from the previous tick.
         Timer1.Enabled = False              '一旦、次の起動を止める
 
-        Dim intRet As Integer = Search_Data()           'メール作成チェック
-
-        Timer1.Enabled = True               '次の起動を許可
+        Try
+            Dim intRet As Integer = Search_Data()           'メール作成チェック
+        Finally
+            Timer1.Enabled = True               '次の起動を許可（検索が例外でも）
+        End Try
 
     End Sub
     ''' <summary>

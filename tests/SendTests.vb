@@ -122,6 +122,11 @@ Public Class SendTests
                                                          f.Search_Data()
                                                          afternoon = NewMails()
                                                          listed = f.lisData.Items.Cast(Of String).ToArray()
+                                                         ' A check that fails (here the database connection) leaves the checks running.
+                                                         NpgsqlConn.Close()
+                                                         Assert.Throws(Of Reflection.TargetInvocationException)(Sub() GetType(frmCautionMail).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.Timer1, EventArgs.Empty}))
+                                                         NpgsqlConn.Open()
+                                                         Assert.True(f.Timer1.Enabled)
                                                          f.cmdStop.PerformClick()
                                                          Assert.False(f.Timer1.Enabled)
                                                          f.cmdClose.PerformClick()
