@@ -3,6 +3,8 @@ Imports System.IO
 
 Public Class frmMain
 
+    Dim strSearchDay As String = ""     '検索した予約日（メールの＊１）
+
     '文例設定
     Private Sub cmdDoc1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDoc1.Click
 
@@ -464,6 +466,7 @@ Public Class frmMain
         ' The picker's short-date text with slashes removed must match yykymd, e.g. "yyyy/MM/dd"
         ' -> "yyyyMMdd".
         strYDay = txtYDay.Text.ToString.Replace("/", "")
+        strSearchDay = txtYDay.Text
 
         '日付指定
         strStartD = ""
@@ -912,8 +915,8 @@ Public Class frmMain
         ' The full-width markers ＊１ to ＊５ in the template are replaced one after another. Markers
         ' that are not in the text are left as is.
         strMailBody = txtDoc.Text
-        ' The date comes from the picker at send time, not from the date used for the last search.
-        strMailBody = strMailBody.Replace("＊１", txtYDay.Text)
+        ' The date is the one of the last search, whatever the picker shows at send time.
+        strMailBody = strMailBody.Replace("＊１", strSearchDay)
         strMailBody = strMailBody.Replace("＊２", strYDate)
         strMailBody = strMailBody.Replace("＊３", strKa)
         strMailBody = strMailBody.Replace("＊４", strDr)

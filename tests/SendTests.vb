@@ -42,6 +42,8 @@ Public Class SendTests
         RunProgram(Sub(main)
                        SearchAndChoose(main)
                        main.dgvData.CurrentCell = main.dgvData.Rows(3).Cells(0)
+                       ' The mail states the searched date, not one picked after the search.
+                       main.txtYDay.Value = Date.Today.AddDays(1)
                        main.cmdSendPerson.PerformClick()
                        mails = NewMails()
                    End Sub)
