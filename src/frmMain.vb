@@ -477,10 +477,10 @@ Public Class frmMain
         strSQL = ""
         strSQL2 = Nothing
         If txtTime1.Text.Length > 0 Then
-            ' "11:00" becomes 1100 and is compared with the numeric yyktime. txtTime2 is parsed
-            ' only when txtTime1 is set, so this depends on cmdSearch_Click requiring both times
-            ' or neither.
-            strStartD = " AND yyktime>=" & Integer.Parse(txtTime1.Text.Replace(":", "")) & " AND yyktime<=" & Integer.Parse(txtTime2.Text.Replace(":", ""))
+            ' "11:00" (or any form the date check in cmdSearch_Click accepts, such as "11時00分")
+            ' becomes 1100 and is compared with the numeric yyktime. txtTime2 is parsed only when
+            ' txtTime1 is set, so this depends on cmdSearch_Click requiring both times or neither.
+            strStartD = " AND yyktime>=" & Integer.Parse(CDate(txtYDay.Value & " " & txtTime1.Text).ToString("HHmm")) & " AND yyktime<=" & Integer.Parse(CDate(txtYDay.Value & " " & txtTime2.Text).ToString("HHmm"))
         End If
         '診療科
         If cmbKa.Text.Length > 0 Then

@@ -19,6 +19,10 @@ Public Class SearchTests
                        main.txtTime2.Text = "11:00"
                        main.cmdSearch.PerformClick()
                        Assert.Equal({"00002", "00005"}, Column(main, 3))
+                       main.txtTime1.Text = "10時"
+                       main.txtTime2.Text = "11時00分"
+                       main.cmdSearch.PerformClick()
+                       Assert.Equal({"00002", "00005"}, Column(main, 3))
                        main.txtTime1.Text = ""
                        main.txtTime2.Text = ""
                        main.cmbKa.SelectedIndex = 1
