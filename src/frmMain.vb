@@ -356,9 +356,8 @@ Public Class frmMain
 
         Catch ex As Exception
 
-            ' IndexOf returns 0 for a message that begins with this phrase, so that case falls to
-            ' the generic message.
-            If ex.Message.IndexOf("接続の確立に失敗") > 0 Then
+            ' The phrase anywhere in the message, at its start too, means the connection failed.
+            If ex.Message.IndexOf("接続の確立に失敗") >= 0 Then
                 MessageBox.Show("ORCAに接続できません。", "ORCA接続エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 NpgsqlConnOpen = False
             Else
