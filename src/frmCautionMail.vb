@@ -208,6 +208,8 @@ Public Class frmCautionMail
                 strNowPatientID = NpgsqlDataRdr("ptid").ToString.Trim
                 'E-Mail ADDRESS
                 strEmail = NpgsqlDataRdr("email").ToString.Trim
+                ' A patient with no e-mail address gets no mail, and the appointment stays unsent.
+                If strEmail.Length = 0 Then Continue Do
                 '患者番号
                 strPtNum = NpgsqlDataRdr("ptnum").ToString.Trim
                 '患者名

@@ -109,6 +109,8 @@ Public Class frmMain
             ' Column 12 holds the e-mail, column 3 the patient number and column 4 the name. These
             ' indexes follow the column order in Set_Grid.
             strTo = dgvP.Rows(intPt).Cells(12).Value.ToString
+            ' A patient with no e-mail address is passed over.
+            If strTo.Length = 0 Then Continue For
             strPtNum = dgvP.Rows(intPt).Cells(3).Value
             strKaName = dgvP.Rows(intPt).Cells(4).Value
             ' Bulk sends leave CC and BCC empty. Only the single and sample sends copy to
@@ -121,7 +123,7 @@ Public Class frmMain
             'メール送信
             intRtn = Send_Mail2(strFrom, strTo, strCc, strBcc, strHed, strBody)
             strEvent = "一括メール送信"
-            ' A log entry is written for every row, whatever Send_Mail2 returned.
+            ' A log entry is written for every row mailed, whatever Send_Mail2 returned.
             intRtn = Log_Write(strEvent, "患者番号：" & strPtNum & " " & strKaName & "(" & strTo & ")宛てに、件名：" & strHed & "本文：" & strBody)
         Next
         dgvP = Nothing

@@ -12,26 +12,32 @@ Public Class SendTests
     <Fact>
     Public Sub SendAllMailsEveryListedRowItsOwnBodyAndLogsEach()
         Prepare()
+        ' 00005 is listed without an e-mail address.
+        Orca("UPDATE tbl_ptinf SET email='' WHERE ptid=5")
         Dim mails As List(Of Mail) = Nothing
-        RunProgram(Sub(main)
-                       main.cmdSearch.PerformClick()
-                       main.cmdSendAll.PerformClick()
-                       main.cmdDoc1.PerformClick()
-                       MessageAnswers.Enqueue(DialogResult.No)
-                       main.cmdSendAll.PerformClick()
-                       Assert.Empty(NewMails())
-                       main.cmdSendAll.PerformClick()
-                       mails = NewMails()
-                   End Sub)
+        Try
+            RunProgram(Sub(main)
+                           main.cmdSearch.PerformClick()
+                           main.cmdSendAll.PerformClick()
+                           main.cmdDoc1.PerformClick()
+                           MessageAnswers.Enqueue(DialogResult.No)
+                           main.cmdSendAll.PerformClick()
+                           Assert.Empty(NewMails())
+                           main.cmdSendAll.PerformClick()
+                           mails = NewMails()
+                       End Sub)
+        Finally
+            Orca("UPDATE tbl_ptinf SET email='ichiro@patient.example' WHERE ptid=5")
+        End Try
         Assert.Equal({"エラー:送信文を選択して下さい。", "送信確認:表示されているデータにメールを送信しますか？", "送信確認:表示されているデータにメールを送信しますか？"}, Messages)
-        Assert.Equal({"taro@patient.example", "hanako@patient.example", "ichiro@patient.example", "jiro@patient.example", "misaki@patient.example"}, mails.Select(Function(m) m.Headers("To")))
+        Assert.Equal({"taro@patient.example", "hanako@patient.example", "jiro@patient.example", "misaki@patient.example"}, mails.Select(Function(m) m.Headers("To")))
         Assert.All(mails, Sub(m)
                               Assert.Equal("ご予約のお知らせ", m.Subject)
                               Assert.Equal("clinic@clinic.example", m.Headers("From"))
                               Assert.False(m.Headers.ContainsKey("Cc"))
                           End Sub)
         Assert.Equal(Today & " 10:30" & vbCrLf & "外科 井上 恵子 検査", mails(1).Body)
-        Assert.Equal(5, LogLines().Count(Function(l) l.Contains(vbTab & "一括メール送信" & vbTab)))
+        Assert.Equal(4, LogLines().Count(Function(l) l.Contains(vbTab & "一括メール送信" & vbTab)))
         Assert.Contains("患者番号：00002 鈴木 花子(hanako@patient.example)宛てに、件名：ご予約のお知らせ", LogLines()(1))
     End Sub
 
@@ -93,9 +99,10 @@ Public Class SendTests
     <Fact>
     Public Sub ReminderMailsEachDueUnarrivedAppointmentOnceAndStops()
         Prepare()
-        ' Beside the sample data: 00001 has an afternoon appointment too, and 00003 one at 09:00
-        ' with the same department and doctor as 00001, whose comment rows interleave with 00001's.
-        Orca("UPDATE tbl_yyk SET termid='';" &
+        ' Beside the sample data: 00001 has an afternoon appointment too, 00003 one at 09:00 with
+        ' the same department and doctor as 00001, whose comment rows interleave with 00001's, and
+        ' 00002 (due at 10:30) has no e-mail address.
+        Orca("UPDATE tbl_yyk SET termid=''; UPDATE tbl_ptinf SET email='' WHERE ptid=2;" &
              "INSERT INTO tbl_yyk (ptid, yykymd, yyktime, keyyyktime, yykid, sryka, drcd, yykkbn, srynaiyo, kakren) VALUES " &
              "(1, to_char(current_date, 'YYYYMMDD'), 1300, '1300', 1, '02', '10002', '02', '01', '01'), (3, to_char(current_date, 'YYYYMMDD'), 900, '0900', 2, '01', '10001', '01', '02', '01');" &
              "INSERT INTO tbl_yykcom (yykid, keyyyktime, yykymd, drcd, srynaiyo, rennum, comment) VALUES " &
@@ -136,17 +143,17 @@ Public Class SendTests
                            main.mnuDayMail.PerformClick()
                        End Sub)
         Finally
-            Orca("DELETE FROM tbl_yyk WHERE yyktime=1300 OR yykid=2; DELETE FROM tbl_yykcom WHERE yykid=2")
+            Orca("DELETE FROM tbl_yyk WHERE yyktime=1300 OR yykid=2; DELETE FROM tbl_yykcom WHERE yykid=2; UPDATE tbl_ptinf SET email='hanako@patient.example' WHERE ptid=2")
         End Try
         Assert.Equal({"開始エラー:送信文を選択して下さい。"}, Messages)
-        Assert.Equal({"hanako@patient.example", "jiro@patient.example", "taro@patient.example"}, mails.Select(Function(m) m.Headers("To")).OrderBy(Function(t) t))
+        Assert.Equal({"jiro@patient.example", "taro@patient.example"}, mails.Select(Function(m) m.Headers("To")).OrderBy(Function(t) t))
         Dim taro As Mail = mails.Single(Function(m) m.Headers("To") = "taro@patient.example")
         Assert.Equal("taro@patient.example, cc@clinic.example, bcc@clinic.example", taro.Headers("X-RcptTo"))
         Assert.Equal(Today & " 09:00" & vbCrLf & "内科 青木 一郎 診察", taro.Body)
         Assert.Empty(again)
         Assert.Equal({"taro@patient.example", Today & " 13:00" & vbCrLf & "外科 井上 恵子 検査"}, {afternoon.Single().Headers("To"), afternoon.Single().Body})
-        Assert.Equal("患者番号：00002 鈴木 花子(hanako@patient.example)宛てに、件名：ご予約のお知らせを送信", listed(2))
-        Assert.Equal(4, listed.Length)
-        Assert.Equal(4, LogLines().Count(Function(l) l.Contains(vbTab & "メール送信" & vbTab)))
+        Assert.Equal("患者番号：00001 山田 太郎(taro@patient.example)宛てに、件名：ご予約のお知らせを送信", listed(2))
+        Assert.Equal(3, listed.Length)
+        Assert.Equal(3, LogLines().Count(Function(l) l.Contains(vbTab & "メール送信" & vbTab)))
     End Sub
 End Class
