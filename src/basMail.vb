@@ -52,22 +52,18 @@ Module basMail
     Function Put_Sys_SMTP() As Integer
 
         Dim iRtn As Integer
-        Dim alData As New System.Text.StringBuilder
         Dim iniPath As String
-        Dim appPass2 As String
+        Dim appPath2 As String
 
         Put_Sys_SMTP = 0
-        
+
         'iniファイル名
-        alData.Capacity = 256
-
-
-        appPass2 = Get_AppPath2()
-        If appPass2.EndsWith("\") = False Then
-            appPass2 = appPass2 & "\"
+        appPath2 = Get_AppPath2()
+        If appPath2.EndsWith("\") = False Then
+            appPath2 = appPath2 & "\"
         End If
 
-        iniPath = appPass2 & Get_AppExeName2() & ".ini"
+        iniPath = appPath2 & Get_AppExeName2() & ".ini"
 
         iRtn = WritePrivateProfileString("SMTP", "ServerName", strSMTPHost, iniPath)
         iRtn = WritePrivateProfileString("SMTP", "PortNumber", intSMTPPort.ToString.Trim, iniPath)
@@ -103,7 +99,7 @@ Module basMail
     End Function
 
     'メール送信　共通
-    Public Function Send_Mail2(ByVal strStmpFrom As String, ByVal strSMTPTo As String, ByVal strSMTPCc As String, ByVal strSMTPBcc As String, _
+    Public Function Send_Mail2(ByVal strSMTPFrom As String, ByVal strSMTPTo As String, ByVal strSMTPCc As String, ByVal strSMTPBcc As String, _
                                ByVal StrMailTitle As String, ByVal strMailText As String) As Integer
 
         Dim sendMessage As MailMessage
@@ -129,7 +125,7 @@ Module basMail
             Try
 
                 'メールの送信元のメールアドレスとメールアドレスの表示名の指定
-                sendMessage.From = New System.Net.Mail.MailAddress(strStmpFrom)
+                sendMessage.From = New System.Net.Mail.MailAddress(strSMTPFrom)
 
                 'メールの送信先のメールアドレス指定
                 sendMessage.To.Add(New System.Net.Mail.MailAddress(strSMTPTo))       'To（指定可）
