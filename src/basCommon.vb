@@ -12,12 +12,6 @@ Module basCommon
 
     End Function
 
-    Public Function Get_AppPath() As String
-
-        Return Get_AppPath2()
-
-    End Function
-
     'プログラムのファイル名（拡張子なし）
     Public Function Get_AppExeName2() As String
 

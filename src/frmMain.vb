@@ -304,7 +304,7 @@ Public Class frmMain
             intRtn = Get_Sys_ORCA2()
 
             'メニュー制御
-            mnuHelpManual.Enabled = File.Exists(Get_AppPath() & "\manual.pdf")
+            mnuHelpManual.Enabled = File.Exists(Get_AppPath2() & "\manual.pdf")
 
             '注意喚起メール
             mnuDayMail.Enabled = (strCautionMail = "1")
