@@ -195,7 +195,7 @@ Public Class frmMain
         Dim dgvP As DataGridView
         Dim pt As Point
         Dim strBakSMTPHost As String = ""
-        Dim strBakSMTPPort As Integer = 0
+        Dim intBakSMTPPort As Integer = 0
         Dim strBakSMTPUser As String = ""
         Dim strBakSMTPPass As String = ""
 
@@ -203,7 +203,7 @@ Public Class frmMain
         'SAMPLEのメール送信設定は別に
 
         strBakSMTPHost = strSMTPHost
-        strBakSMTPPort = intSMTPPort
+        intBakSMTPPort = intSMTPPort
         strBakSMTPUser = strSMTPUser
         strBakSMTPPass = strSMTPPass
         ' The sample send uses its own SMTP settings in place of the shared ones. The Finally
@@ -249,7 +249,7 @@ Public Class frmMain
             ' Runs even when the user cancels or no row is selected, so the shared SMTP settings
             ' are never left swapped.
             strSMTPHost = strBakSMTPHost
-            intSMTPPort = strBakSMTPPort
+            intSMTPPort = intBakSMTPPort
             strSMTPUser = strBakSMTPUser
             strSMTPPass = strBakSMTPPass
         End Try
@@ -290,7 +290,7 @@ Public Class frmMain
                 Me.Text = Me.Text & " - 試用中"
             End If
             ' The sample button and the title suffix appear only while intUserComplet is 0.
-            cmdSendSample.Visible = If(intUserComplet = 0, True, False)
+            cmdSendSample.Visible = (intUserComplet = 0)
 
             txtYDay.Value = Date.Today
 
@@ -346,14 +346,14 @@ Public Class frmMain
 
             ' strDoc is indexed 1 to 8, one entry per template button. An empty entry disables its
             ' button.
-            cmdDoc1.Enabled = If(strDoc(1).Length > 0, True, False)
-            cmdDoc2.Enabled = If(strDoc(2).Length > 0, True, False)
-            cmdDoc3.Enabled = If(strDoc(3).Length > 0, True, False)
-            cmdDoc4.Enabled = If(strDoc(4).Length > 0, True, False)
-            cmdDoc5.Enabled = If(strDoc(5).Length > 0, True, False)
-            cmdDoc6.Enabled = If(strDoc(6).Length > 0, True, False)
-            cmdDoc7.Enabled = If(strDoc(7).Length > 0, True, False)
-            cmdDoc8.Enabled = If(strDoc(8).Length > 0, True, False)
+            cmdDoc1.Enabled = strDoc(1).Length > 0
+            cmdDoc2.Enabled = strDoc(2).Length > 0
+            cmdDoc3.Enabled = strDoc(3).Length > 0
+            cmdDoc4.Enabled = strDoc(4).Length > 0
+            cmdDoc5.Enabled = strDoc(5).Length > 0
+            cmdDoc6.Enabled = strDoc(6).Length > 0
+            cmdDoc7.Enabled = strDoc(7).Length > 0
+            cmdDoc8.Enabled = strDoc(8).Length > 0
 
 
         Catch ex As Exception
@@ -435,46 +435,27 @@ Public Class frmMain
     Private Function Set_Data() As Integer
 
         Dim intRtn As Integer
-        Dim intPt As Integer = 0
         Dim intPt2 As Integer = 0
-        Dim intPt3 As Integer = 0
         Dim intPt4 As Integer = 0
         Dim strYTime As String
         Dim strYDay, strSQL, strSQL2() As String
-        Dim strDr As String
-        Dim strMemo As String = ""
-        Dim strSyuikiKbn As String = ""
-        Dim strRenrakuKbn As String = ""
-        Dim strEvent, strOLDEvent As String
-        Dim strColor As String = ""
-        Dim strBackColor As String = ""
-        Dim strDrCode As String = ""
-        Dim strSyuikiKbnCode As String = ""
-        Dim strRenrakkuKbnCode As String = ""
-        Dim strStartD, strEndD As String
+        Dim strStartD As String
         Dim intRow As Integer = 0
-        Dim strYYKID, strOldYYKID As String
+        Dim strYYKID As String
         Dim intCount As Integer = 0
         Dim dgvP As DataGridView
 
         strYTime = ""
         strYDay = ""
-        strDr = ""
-        strOLDEvent = ""
         strYYKID = ""
-        strOldYYKID = ""
 
         ' The picker's short-date text with slashes removed must match yykymd, e.g. "yyyy/MM/dd"
         ' -> "yyyyMMdd".
-        strYDay = txtYDay.Text.ToString.Replace("/", "")
+        strYDay = txtYDay.Text.Replace("/", "")
         strSearchDay = txtYDay.Text
 
-        '日付指定
-        strStartD = ""
-        strEndD = ""
         '時間指定
         strStartD = ""
-        strEndD = ""
         strSQL = ""
         strSQL2 = Nothing
         If txtTime1.Text.Length > 0 Then
@@ -673,7 +654,7 @@ Public Class frmMain
     'ORCA医師マスター読み込み
     Private Function Set_Doctor() As Integer
 
-        Dim intRtn, intCount As Integer
+        Dim intCount As Integer
 
         cmbDoctor.Items.Clear()
 
@@ -693,9 +674,6 @@ Public Class frmMain
     'データグリッドビュー制御
     Private Function Set_Grid() As Integer
 
-        Dim intRtn As Integer
-        Dim strEvent As String = ""
-        Dim intCount As Integer = 0
         Dim dgvP As DataGridView
 
 
@@ -874,7 +852,7 @@ Public Class frmMain
     'ORCA診療科マスター読み込み
     Private Function Set_Ka() As Integer
 
-        Dim intRtn, intCount As Integer
+        Dim intCount As Integer
 
         cmbKa.Items.Clear()
 
@@ -928,7 +906,7 @@ Public Class frmMain
     End Function
     Private Function Set_Yoyaku_Detail() As Integer
 
-        Dim intRtn, intCount As Integer
+        Dim intCount As Integer
 
         cmbNaiyo.Items.Clear()
 
