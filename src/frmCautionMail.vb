@@ -67,12 +67,12 @@ Public Class frmCautionMail
             MessageBox.Show("送信文を選択して下さい。", "開始エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        Set_Buttun(False)           'ボタンの制御
+        Set_Button(False)           'ボタンの制御
     End Sub
 
     Private Sub cmdStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStop.Click
         '中止
-        Set_Buttun(True)            'ボタンの制御
+        Set_Button(True)            'ボタンの制御
     End Sub
 
     ''' <summary>
@@ -121,10 +121,10 @@ Public Class frmCautionMail
         Dim strSQL As String = ""
         Dim strSQL2 As String = ""
         Dim intRtn As Integer
-        Dim iconH As Integer
-        Dim iconM As Integer
+        Dim intHour As Integer
+        Dim intMinute As Integer
 
-        Dim strMailTo As String
+        Dim strMailFrom As String
         Dim strMailCC As String = ""
         Dim strMailBCC As String = ""
 
@@ -141,7 +141,6 @@ Public Class frmCautionMail
         Dim strDRC As String
         Dim strYYKKBN As String
 
-        Dim strKaName As String
         Dim strDrName As String
         Dim strYyName As String
         Dim iLen As Integer
@@ -150,33 +149,33 @@ Public Class frmCautionMail
         Dim hsSent As New HashSet(Of String)    'この検索で送信した予約
 
         '送信用
-        strMailTo = strMailFrom
+        strMailFrom = basORCA_Yoyaku_Mail.strMailFrom
         strMailCC = basORCA_Yoyaku_Mail.strMailCC
         strMailBCC = basORCA_Yoyaku_Mail.strMailBCC
 
         '対象日変換(yyyymmdd)
         strYYKYMD = strWDay.Replace("/", "")
         '対象時刻変換（hhmm)
-        iconH = Integer.Parse(strWTime.Substring(0, 2))
+        intHour = Integer.Parse(strWTime.Substring(0, 2))
         ' strWTime is "HH:mm", so the minutes start at index 3.
-        iconM = Integer.Parse(strWTime.Substring(3, 2))
+        intMinute = Integer.Parse(strWTime.Substring(3, 2))
 
         '加算する
-        iconM += basORCA_Yoyaku_Mail.intCautionMailTime
+        intMinute += basORCA_Yoyaku_Mail.intCautionMailTime
 
         ' Only one carry or borrow is applied, so the minutes after adding must stay between -60
         ' and 119.
-        If iconM < 0 Then
+        If intMinute < 0 Then
             'マイナス
-            iconH -= 1
-            iconM += 60
-        ElseIf iconM > 59 Then
-            iconH += 1
-            iconM -= 60
+            intHour -= 1
+            intMinute += 60
+        ElseIf intMinute > 59 Then
+            intHour += 1
+            intMinute -= 60
         End If
 
         '文字列に整形
-        strWhere = " AND tbl_yyk.yyktime<=" & ((iconH * 100) + iconM).ToString
+        strWhere = " AND tbl_yyk.yyktime<=" & ((intHour * 100) + intMinute).ToString
         '予約データ検索用 SQL 文作成
         strSQL = "SELECT tbl_ptnum.ptnum, tbl_ptinf.kananame, tbl_ptinf.name, tbl_ptinf.sex, " _
             & "tbl_ptinf.birthday, tbl_ptinf.home_tel1, tbl_ptinf.keitai_tel, tbl_uketuke.ukeymd, " _
@@ -241,7 +240,7 @@ Public Class frmCautionMail
                 strDoc = strDoc.Replace("＊５", strYyName)                   '予約内容
 
                 'メール送信
-                intRtn = Send_Mail2(strMailTo, strEmail, strMailCC, strMailBCC, strHed, strDoc)
+                intRtn = Send_Mail2(strMailFrom, strEmail, strMailCC, strMailBCC, strHed, strDoc)
 
                 'メール送信ログを記録する。
                 intRtn = Log_Write("メール送信", "患者番号：" & strPtNum & " " & strName & "(" & strEmail & ")宛てに、件名：" & strHed & "本文：" & strDoc)
@@ -266,7 +265,7 @@ Public Class frmCautionMail
     ''' True is the idle state, with Start and Close enabled. False is the running state, with only
     ''' Stop enabled and the timer on.
     ''' </summary>
-    Private Sub Set_Buttun(ByVal blnWork As Boolean)
+    Private Sub Set_Button(ByVal blnWork As Boolean)
         'ボタンの制御
         cmdStart.Enabled = blnWork
         cmdStop.Enabled = Not blnWork

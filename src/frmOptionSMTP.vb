@@ -27,8 +27,6 @@ Public Class frmOptionSMTP
 
     Private Sub frmOptionSMTP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim strMSG As String = ""
-
         Me.Icon = frmMain.Icon
 
         Me.txtSMTPServer.Text = strSMTPHost
